@@ -70,15 +70,14 @@ Public Interface ITransferOptions
                     Return tmp.Substring(startpos + 1, endpos - startpos - 1)
                 Else
                     ' Without parentheses the default depends on the type, compared
-                    ' case-insensitively and exactly. Only "Double" (giving "0") and "Bool"
-                    ' (giving "False") produce a non-empty default, so "Boolean" or "Date" give
-                    ' "".
+                    ' case-insensitively and exactly. Only "Double" (giving "0") and "Bool" or
+                    ' "Boolean" (giving "False") produce a non-empty default, so "Date" gives "".
                     Select Case SourceType.ToUpper()
                         Case ""
                             Return ""
                         Case "DOUBLE"
                             Return "0"
-                        Case "BOOL"
+                        Case "BOOL", "BOOLEAN"
                             Return "False"
                         Case Else
                             Return ""

@@ -17,7 +17,7 @@ Public Class DataClassTests
         Assert.Equal("0.5", Source("Mass(0.5").SourceDefault)
         Assert.Equal("0", Source("Mass", "double").SourceDefault)
         Assert.Equal("False", Source("Mass", "Bool").SourceDefault)
-        Assert.Equal("", Source("Mass", "Boolean").SourceDefault)
+        Assert.Equal("False", Source("Mass", "Boolean").SourceDefault)
         Assert.Equal("", Source("Mass", "").SourceDefault)
     End Sub
 
