@@ -40,12 +40,10 @@ Public Interface ITransferOptions
         <ComponentModel.Browsable(False)> _
         Public ReadOnly Property SourceNameString As String
             Get
-                Dim tmp As String
                 ' Cuts SourceName at the first "(", so "Mass(0.5)" gives "Mass"; a name without a
                 ' parenthesis comes back unchanged.
                 If SourceName.Contains("(") Then
-                    tmp = SourceName
-                    Return tmp.Substring(0, tmp.IndexOf("("c))
+                    Return SourceName.Substring(0, SourceName.IndexOf("("c))
                 Else
                     Return SourceName
                 End If
@@ -60,14 +58,13 @@ Public Interface ITransferOptions
                 ' ")". For "Mass(0.5)", startpos is 4 and endpos is 8, so Substring(5, 3) gives
                 ' "0.5".
                 If SourceName.Contains("(") Then
-                    Dim tmp As String = SourceName
-                    Dim startpos As Integer = tmp.IndexOf("("c)
-                    Dim endpos As Integer = tmp.IndexOf(")"c)
+                    Dim startpos As Integer = SourceName.IndexOf("("c)
+                    Dim endpos As Integer = SourceName.IndexOf(")"c)
                     ' With no closing parenthesis the text runs to the end: "Mass(0.5" has endpos
                     ' 8 and also gives "0.5".
-                    If endpos < 0 Then endpos = tmp.Length
+                    If endpos < 0 Then endpos = SourceName.Length
                     If startpos < 0 Then startpos = endpos
-                    Return tmp.Substring(startpos + 1, endpos - startpos - 1)
+                    Return SourceName.Substring(startpos + 1, endpos - startpos - 1)
                 Else
                     ' Without parentheses the default depends on the type, compared
                     ' case-insensitively and exactly. Only "Double" (giving "0") and "Bool" or
