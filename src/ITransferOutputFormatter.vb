@@ -5,7 +5,7 @@ Public Interface ITransferOutputFormatter
 
     Property ErrText As String
 
-    Function InitOutput(ByVal OOptions As ITransferOutputOptions, ByVal TOptions As ITransferInputParser) As Boolean
+    Function InitOutput(ByVal OOptions As ITransferOutputOptions, ByVal InParser As ITransferInputParser) As Boolean
     Function WriteNodes(ByVal TOptions As ITransferOptions, ByVal InParser As ITransferInputParser) As Boolean
     Function WriteBom(ByVal TOptions As ITransferOptions, ByVal InParser As ITransferInputParser) As Boolean
     Function FinalizeOuput() As Boolean
